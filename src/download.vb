@@ -1,0 +1,32 @@
+Imports System.Net
+
+Public Class download
+    Public WithEvents downloader As Net.WebClient
+
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        ' Timer1 is enabled by the designer and would keep ticking, so it is switched off first to
+        ' start the download only once, after the form has loaded.
+        Timer1.Enabled = False
+        DownloadStart()
+    End Sub
+
+    Sub DownloadStart()
+        Label2.Text = "0%"
+        ProgressBar1.Visible = True
+        downloader = New WebClient()
+        downloader.DownloadFileAsync(New Uri("https://drive.google.com/u/0/uc?id=FILE_ID_PLACEHOLDER&export=download"), pathnya + "\Buku Panduan Belajar Membaca Mushaf Al-Qur'an Isyarat Versi PDF_LANRODEX.pdf")
+    End Sub
+
+    Private Sub downloader_DownloadProgressChanged(sender As Object, e As DownloadProgressChangedEventArgs) Handles downloader.DownloadProgressChanged
+        ProgressBar1.Value = e.ProgressPercentage
+        Label2.Text = e.ProgressPercentage & "%"
+        ' The window disposes itself once progress reaches 100.
+        If e.ProgressPercentage = 100 Then
+            Dispose()
+        End If
+    End Sub
+
+    Private Sub download_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+    End Sub
+End Class
