@@ -7,6 +7,10 @@ Option Explicit On
 Partial Friend NotInheritable Class Globals
     
     Private Shared _factory As Global.Microsoft.Office.Tools.Word.ApplicationFactory
+
+    Private Shared _ThisAddIn As ThisAddIn
+
+    Private Shared _ThisRibbonCollection As ThisRibbonCollection
     
     ''' <summary>
     ''' Only shared members; no instances.

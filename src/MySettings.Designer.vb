@@ -326,4 +326,40 @@ Partial Friend NotInheritable Class MySettings
             Me("insertIsyarat") = value
         End Set
     End Property
+    
+    <Global.System.Configuration.UserScopedSettingAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Configuration.DefaultSettingValueAttribute("https://drive.google.com/u/0/uc?id=FILE_ID_PLACEHOLDER&export=download")>  _
+    Public Property PanduanUrl() As String
+        Get
+            Return CType(Me("PanduanUrl"),String)
+        End Get
+        Set
+            Me("PanduanUrl") = value
+        End Set
+    End Property
 End Class
+
+Namespace My
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(), _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute()> _
+    Friend Module MySettingsProperty
+        Private valuesSet As Boolean
+
+        Friend ReadOnly Property Settings() As Global.QuranElvitroSimple.MySettings
+            Get
+                ' Mono's settings provider saves a setting that still holds its default as empty,
+                ' so that later reads give "" in place of the default: each is given its own value
+                ' once, before any save.
+                If Not valuesSet Then
+                    valuesSet = True
+                    For Each p As Global.System.Configuration.SettingsProperty In Global.QuranElvitroSimple.MySettings.Default.Properties
+                        Global.QuranElvitroSimple.MySettings.Default(p.Name) = Global.QuranElvitroSimple.MySettings.Default(p.Name)
+                    Next
+                End If
+                Return Global.QuranElvitroSimple.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace

@@ -108,6 +108,7 @@ Partial Public NotInheritable Class ThisAddIn
 
     Public Sub loadMultiplePane(doc As Microsoft.Office.Interop.Word.Document)
         myMultipleTransControl = New MultiTransControl()
+        myMultipleTransControl.initial()
         myMultipleTransControl.Visible = True
         ' The title is the key RemoveMultiplePanes matches on, so the two strings must be changed
         ' together.
@@ -132,6 +133,31 @@ Partial Public NotInheritable Class ThisAddIn
     End Sub
 
     Private Sub ThisAddIn_Shutdown() Handles Me.Shutdown
+    End Sub
+
+    ''' <summary>
+    ''' The Add* methods give each open document its pane and show it, since a new pane stays
+    ''' hidden until Visible is set.
+    ''' </summary>
+    Private Sub AddAllBrowsePanes()
+        For Each doc As Word.Document In Application.Documents
+            loadBrowsePane(doc)
+            myBrowsePane.Visible = True
+        Next
+    End Sub
+
+    Private Sub AddAllSearchPanes()
+        For Each doc As Word.Document In Application.Documents
+            loadSearchPane(doc)
+            myCustomTaskPane.Visible = True
+        Next
+    End Sub
+
+    Private Sub AddAllMultiplePanes()
+        For Each doc As Word.Document In Application.Documents
+            loadMultiplePane(doc)
+            myMultiTranslationPane.Visible = True
+        Next
     End Sub
 
     Public Sub togleBrowse(b As Boolean)

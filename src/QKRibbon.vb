@@ -406,6 +406,10 @@ Public Class QKRibbon
                 frm = New pdfViewer
                 frm.ShowDialog()
             Case "pandIsyarat"
+                If Not IO.File.Exists(pathnya & "\Buku Panduan Belajar Membaca Mushaf Al-Qur'an Isyarat Versi PDF_LANRODEX.pdf") Then
+                    frm = New download
+                    frm.ShowDialog()
+                End If
                 Process.Start(pathnya & "\Buku Panduan Belajar Membaca Mushaf Al-Qur'an Isyarat Versi PDF_LANRODEX.pdf")
         End Select
 

@@ -14,7 +14,7 @@ Public Class download
         Label2.Text = "0%"
         ProgressBar1.Visible = True
         downloader = New WebClient()
-        downloader.DownloadFileAsync(New Uri("https://drive.google.com/u/0/uc?id=FILE_ID_PLACEHOLDER&export=download"), pathnya + "\Buku Panduan Belajar Membaca Mushaf Al-Qur'an Isyarat Versi PDF_LANRODEX.pdf")
+        downloader.DownloadFileAsync(New Uri(My.Settings.PanduanUrl), pathnya + "\Buku Panduan Belajar Membaca Mushaf Al-Qur'an Isyarat Versi PDF_LANRODEX.pdf")
     End Sub
 
     Private Sub downloader_DownloadProgressChanged(sender As Object, e As DownloadProgressChangedEventArgs) Handles downloader.DownloadProgressChanged
