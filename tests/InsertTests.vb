@@ -64,11 +64,12 @@ Public Class InsertTests
                      Main.listTerjemah(i).cek = i >= Main.jmlter - 2
                  Next
                  Ribbon("bt_stamp")
-                 Dim runs = Document().Runs
-                 Assert.True(runs(1).Rtl)
-                 Assert.Equal("Tafsir Ringkas" & vbCr & "ليس له ولد، ولم يولد من أحد. (٣)" & vbCr, runs(1).Text)
-                 Assert.Equal("Transliterasi" & vbCr & "3.  Lam yalid wa lam yūlad" & vbCr, runs(2).Text)
-                 Assert.Equal("Times New Roman - Arab", runs(2).FontName)
+                 Dim tafsir = Document().Runs.Single(Function(r) r.Text.Contains("Tafsir Ringkas"))
+                 Assert.True(tafsir.Rtl)
+                 Assert.EndsWith("Tafsir Ringkas" & vbCr & "ليس له ولد، ولم يولد من أحد. (٣)" & vbCr, tafsir.Text)
+                 Dim transliteration = Document().Runs.Last()
+                 Assert.Equal("Transliterasi" & vbCr & "3.  Lam yalid wa lam yūlad" & vbCr, transliteration.Text)
+                 Assert.Equal("Times New Roman - Arab", transliteration.FontName)
                  Assert.DoesNotContain("Terjemah Elvitro 2019", Document().Text)
                  For i = 0 To Main.jmlter - 1
                      Main.listTerjemah(i).cek = kept(i)

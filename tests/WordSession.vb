@@ -18,7 +18,6 @@ Public Module WordSession
     Sub New()
         _Scratch = Path.Combine(Path.GetTempPath(), "quran-elvitro-tests-" & Guid.NewGuid().ToString("N"))
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", _Scratch)
-        Environment.SetEnvironmentVariable("MONO_IOMAP", "all")
         ' The UI thread touches none of this module's members until its constructor ends: it
         ' would wait on the constructor, which waits on it.
         Dim ready As New ManualResetEvent(False)
@@ -31,6 +30,7 @@ Public Module WordSession
                     Dim handle = form.Handle
                     word = New WordHost()
                     shown = word.Load(GetType(ThisAddIn).Assembly)
+                    word.Application.ActiveDocument.ActiveWindow.Form.Show()
                 Catch ex As Exception
                     failure = ex
                 End Try
