@@ -7,6 +7,7 @@ Public Class StartupTests
         Dim folder = AppDomain.CurrentDomain.BaseDirectory
         Dim word As New ProcessStartInfo("mono", """" & Path.Combine(folder, "WordStandIn.exe") & """ """ & Path.Combine(folder, "QuranElvitroSimple.dll") & """") With {
             .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
+        word.EnvironmentVariables("XDG_DATA_HOME") = Scratch
         Using p = Process.Start(word)
             p.StandardInput.WriteLine("tgBrowse")
             p.StandardInput.WriteLine("quit")
@@ -16,14 +17,10 @@ Public Class StartupTests
             Assert.Contains("ayahFrom (comboBox): enabled, text ""1"", 7 items", said)
             Assert.Contains("cbSize (editBox): enabled, text ""10""", said)
             Assert.Contains("cbTranslation (comboBox): enabled, text ""Terjemah Elvitro 2019"", 4 items", said)
+            Assert.Contains("cbAyah (checkBox): enabled, pressed", said)
+            Assert.Contains("tgEnter (toggleButton): disabled", said)
+            Assert.Contains("cbArabName (comboBox): disabled", said)
             Assert.Contains("Word closed, 0 task pane(s) left in its window", said)
         End Using
-    End Sub
-
-    <Fact>
-    Public Sub TheRibbonShowsTheSettingsWhenLoaded()
-        Assert.Contains("cbAyah (checkBox): enabled, pressed", Startup)
-        Assert.Contains("tgEnter (toggleButton): disabled", Startup)
-        Assert.Contains("cbArabName (comboBox): disabled", Startup)
     End Sub
 End Class
