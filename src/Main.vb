@@ -88,16 +88,20 @@ Public Module Main
         Return surat(surah).pos_ayat + ayah
     End Function
 
-    ''' <summary>A verse's Arabic text, ending in a space, since the insertion joins verses as they come.</summary>
+    ''' <summary>A verse's Arabic text.</summary>
     Public Function ambilayahhafs(surah As Integer, ayah As Integer, version As Integer) As String
-        Dim text As String = ""
-        Return If(hafs.TryGetValue(idx(surah, ayah), text), text & " ", "")
+        Return ayat(hafs, surah, ayah)
     End Function
 
-    ''' <summary>A verse's text in the isyarat mushaf, ending in a space like ambilayahhafs.</summary>
+    ''' <summary>A verse's text in the isyarat mushaf.</summary>
     Public Function ambilayahisyarat(surah As Integer, ayah As Integer, version As Integer) As String
+        Return ayat(isyarat, surah, ayah)
+    End Function
+
+    ''' <summary>A verse's text ending in a space, since the insertion joins verses as they come; "" when the data lacks it.</summary>
+    Private Function ayat(texts As Dictionary(Of Integer, String), surah As Integer, ayah As Integer) As String
         Dim text As String = ""
-        Return If(isyarat.TryGetValue(idx(surah, ayah), text), text & " ", "")
+        Return If(texts.TryGetValue(idx(surah, ayah), text), text & " ", "")
     End Function
 
     Public Function getTerjemah(type As String, transkey As String, id As Integer) As String
