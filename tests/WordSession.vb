@@ -18,6 +18,7 @@ Public Module WordSession
     Sub New()
         _Scratch = Path.Combine(Path.GetTempPath(), "quran-elvitro-tests-" & Guid.NewGuid().ToString("N"))
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", _Scratch)
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Directory.Delete(_Scratch, True)
         ' The UI thread touches none of this module's members until its constructor ends: it
         ' would wait on the constructor, which waits on it.
         Dim ready As New ManualResetEvent(False)
