@@ -83,8 +83,9 @@ L0:
     End Sub
 
     Private Sub lstFont_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstFont.SelectedIndexChanged
-        ' These two entries keep their font, so a pick made while one is selected is not stored.
-        If cbTransMulti.Text <> "Tafsir Lengkap Elvitro" And cbTransMulti.Text <> "Transliterasi" Then
+        ' These two entries keep their font, so a pick made while one is selected is not stored;
+        ' neither is a pick made while no entry is selected.
+        If cbTransMulti.SelectedIndex > -1 And cbTransMulti.Text <> "Tafsir Lengkap Elvitro" And cbTransMulti.Text <> "Transliterasi" Then
             Main.listTerjemah(cbTransMulti.SelectedIndex).fontname = lstFont.Text
             Main.UpdateFontnama(lstFont.Text, Main.listTerjemah(cbTransMulti.SelectedIndex).transkey)
         End If

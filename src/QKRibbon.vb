@@ -40,7 +40,7 @@ Public Class QKRibbon
         teks_To = 1
         fontAyahName = "LANRODEX Isep Misbah"
 
-        insertAyah = True
+        insertAyah = My.Settings.InsertAyah
 
     End Sub
     Public Sub setSurahdanAyat(surah As Integer, ayah As Integer)
@@ -306,11 +306,17 @@ Public Class QKRibbon
                 ribbon.InvalidateControl("ayahFrom")
                 ribbon.InvalidateControl("ayahto")
             Case "ayahFrom"
-                teks_From = Integer.Parse(text)
-                teks_To = Integer.Parse(text)
+                Dim ayah As Integer
+                If Integer.TryParse(text, ayah) AndAlso ayah >= 1 AndAlso ayah <= Main.surat(teks_Surah).jumlah_ayat Then
+                    teks_From = ayah
+                    teks_To = ayah
+                End If
+                ribbon.InvalidateControl("ayahFrom")
                 ribbon.InvalidateControl("ayahto")
             Case "ayahto"
-                teks_To = Integer.Parse(text)
+                Dim ayah As Integer
+                If Integer.TryParse(text, ayah) AndAlso ayah >= teks_From AndAlso ayah <= Main.surat(teks_Surah).jumlah_ayat Then teks_To = ayah
+                ribbon.InvalidateControl("ayahto")
                 If teks_From = teks_To Then
                     enterEnabled = False
                     useEnter = False
@@ -330,7 +336,7 @@ Public Class QKRibbon
                 My.Settings.Save()
             Case "cbPage"
                 Page_C = Integer.Parse(text)
-            Case "jmlColumn"
+            Case "cbJmlCol"
                 My.Settings.jmlColumn = Integer.Parse(text)
                 jmlColumn = My.Settings.jmlColumn
                 My.Settings.Save()

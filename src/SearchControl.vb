@@ -154,7 +154,7 @@ L0:
         End If
         If rbQuran.Checked = True Then
             richDisplay.Visible = True
-            stringasli = ""
+            stringasli = richDisplay.Text
             stringmod = ""
             i = stringmod.Split(" ")
             ReDim hrf(0)

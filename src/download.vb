@@ -26,6 +26,17 @@ Public Class download
         End If
     End Sub
 
+    Private Sub downloader_DownloadFileCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles downloader.DownloadFileCompleted
+        ' The download has ended, whether or not progress reached 100. A failed one is reported and
+        ' leaves no guide behind, so that the next try downloads it again.
+        If e.Error IsNot Nothing Then
+            IO.File.Delete(pathnya + "\Buku Panduan Belajar Membaca Mushaf Al-Qur'an Isyarat Versi PDF_LANRODEX.pdf")
+            MsgBox("Unduhan gagal: " & e.Error.Message)
+        End If
+        downloader.Dispose()
+        Dispose()
+    End Sub
+
     Private Sub download_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub

@@ -21,6 +21,10 @@ Public Class pdfViewer
 
     End Sub
 
+    Private Sub pdfViewer_FormClosed(ByVal sender As System.Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        PdfViewer1.Document?.Dispose()
+    End Sub
+
     Private Sub pdfViewer_ResizeBegin(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ResizeBegin
 
     End Sub

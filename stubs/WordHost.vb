@@ -125,6 +125,9 @@ Public Class WordHost
                 Callback(c.Element, "onAction", c, c.Pressed)
             Case "button"
                 Callback(c.Element, "onAction", c)
+                ' Windows enables Word again when the add-in disposes its dialog; Mono leaves Word's
+                ' window disabled, so it is enabled here once no dialog is left open.
+                If Not System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Modal) Then Application.ActiveDocument.ActiveWindow.Form.Enabled = True
             Case Else
                 output.WriteLine(c.Id & " takes a text: " & c.Id & " TEXT")
         End Select

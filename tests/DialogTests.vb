@@ -69,6 +69,27 @@ Public Class DialogTests
                  End Sub)
             Assert.True(downloading)
             Assert.Equal(content, File.ReadAllBytes(guide))
+
+            ' With the server gone the download fails: it is reported, and its window closes and leaves no guide.
+            server.Stop()
+            File.Delete(guide)
+            Dim reported As Boolean
+            OnUi(Sub()
+                     Dim waited As Integer
+                     Dim watch As New Windows.Forms.Timer With {.Interval = 100}
+                     AddHandler watch.Tick, Sub()
+                                                Dim last = Application.OpenForms.Cast(Of Form)().Last()
+                                                waited += 1
+                                                If TypeOf last Is download AndAlso waited < 50 OrElse Not last.Modal Then Return
+                                                reported = Not TypeOf last Is download
+                                                last.Close()
+                                            End Sub
+                     watch.Start()
+                     Ribbon("pandIsyarat")
+                     watch.Stop()
+                 End Sub)
+            Assert.True(reported)
+            Assert.False(File.Exists(guide))
         Finally
             server.Stop()
             OnUi(Sub() Settings.PanduanUrl = CStr(Settings.Properties("PanduanUrl").DefaultValue))

@@ -75,6 +75,9 @@ Public Class PaneTests
                  Assert.StartsWith("مِنْ شَرِّ الْوَسْوَاسِ الْخَنَّاسِ", search.richDisplay.Text)
                  Assert.Contains("text ""114. An-Nas""", Ribbon("show surahFrom"))
                  Assert.Contains("text ""4""", Ribbon("show ayahFrom"))
+                 search.rdRootWord.Checked = True
+                 search.lstHasil.SelectedIndex = 3
+                 Assert.Equal("وَمِنْ شَرِّ حَاسِدٍ إِذَا حَسَدَ  ", search.richDisplay.Text)
                  search.txtSearchq.Text = "زلزلة"
                  search.btSearch.PerformClick()
                  Assert.Equal("Kata tidak ditemukan", search.Label1.Text)
@@ -125,6 +128,8 @@ Public Class PaneTests
                  Ribbon("settingMulti")
                  Dim multi = Pane(Of MultiTransControl)()
                  Assert.Equal({"Terjemah Elvitro 2019", "English Translation", "Tafsir Ringkas", "Transliterasi"}, multi.cbTransMulti.Items.Cast(Of String)())
+                 multi.lstFont.SelectedIndex = multi.lstFont.Items.IndexOf("DejaVu Sans")
+                 Assert.Equal("Arial", Main.listTerjemah(1).fontname)
                  multi.cbTransMulti.SelectedIndex = 1
                  multi.cbTransMulti.SetItemChecked(1, True)
                  Assert.True(Main.listTerjemah(1).cek)
