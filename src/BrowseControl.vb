@@ -125,7 +125,7 @@ L0:
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btntema.Click
         lstTema.Items.Clear()
         For j As Int16 = 0 To tema.Count - 1
-            lstTema.Items.Add(CStr(j + 1) & ". " & tema(j).tema)
+            lstTema.Items.Add(j + 1 & ". " & tema(j).tema)
         Next
         txtTerjemah.Visible = False
         txtDisplay.Visible = False
@@ -166,7 +166,7 @@ L0:
             lstTema.Items.Clear()
             For j As Int16 = 0 To tema.Count - 1
                 If InStr(UCase(tema(j).tema), UCase(TextBox1.Text)) > 0 Then
-                    lstTema.Items.Add(CStr(j + 1) & ". " & tema(j).tema)
+                    lstTema.Items.Add(j + 1 & ". " & tema(j).tema)
                 End If
             Next
 
@@ -192,7 +192,7 @@ L0:
         Timer1.Enabled = False
         lstSurat.Items.Clear()
         For i = 1 To 114
-            lstSurat.Items.Add(CStr(i) & ". " & Main.surat(i).nama_dun)
+            lstSurat.Items.Add(i & ". " & Main.surat(i).nama_dun)
         Next
         ' Selecting the first surah runs lstSurat_SelectedIndexChanged before the translation list
         ' below is rebuilt.
@@ -213,7 +213,7 @@ L0:
         lstTranslation.Text = "Terjemah Elvitro 2019"
 
         For j As Int16 = 0 To tema.Count - 1
-            lstTema.Items.Add(CStr(j + 1) & ". " & tema(j).tema)
+            lstTema.Items.Add(j + 1 & ". " & tema(j).tema)
         Next
     End Sub
 End Class

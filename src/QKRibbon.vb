@@ -582,7 +582,7 @@ Public Class QKRibbon
                     ayat = ayat & "﴾ "
                 End If
                 If useAddress Then
-                    ayat = ayat & " (" & surat(teks_Surah).nama_arabic & "/" & CStr(teks_Surah) & ": " & CStr(teks_From) & "-" & CStr(teks_To) & ")"
+                    ayat = ayat & " (" & surat(teks_Surah).nama_arabic & "/" & teks_Surah & ": " & teks_From & "-" & teks_To & ")"
                 End If
                 tulisayat(ayat)
                 If insertIsyarat Then
@@ -607,9 +607,9 @@ Public Class QKRibbon
                     End If
                     If useAddress Then
                         If teks_From = teks_To Then
-                            ayat &= " (" & surat(teks_Surah).nama_arabic & "/" & CStr(teks_Surah) & ": " & CStr(teks_From) & ")"
+                            ayat &= " (" & surat(teks_Surah).nama_arabic & "/" & teks_Surah & ": " & teks_From & ")"
                         Else
-                            ayat = ayat & " (" & surat(teks_Surah).nama_arabic & "/" & CStr(teks_Surah) & ": " & CStr(teks_From) & "-" & CStr(teks_To) & ")"
+                            ayat = ayat & " (" & surat(teks_Surah).nama_arabic & "/" & teks_Surah & ": " & teks_From & "-" & teks_To & ")"
                         End If
 
                     End If
@@ -663,9 +663,9 @@ Public Class QKRibbon
                     End If
                     If useAddress Then
                         If teks_From = teks_To Then
-                            ayat &= " (" & surat(teks_Surah).nama_arabic & "/" & CStr(teks_Surah) & ": " & CStr(teks_From) & ")"
+                            ayat &= " (" & surat(teks_Surah).nama_arabic & "/" & teks_Surah & ": " & teks_From & ")"
                         Else
-                            ayat = ayat & " (" & surat(teks_Surah).nama_arabic & "/" & CStr(teks_Surah) & ": " & CStr(teks_From) & "-" & CStr(teks_To) & ")"
+                            ayat = ayat & " (" & surat(teks_Surah).nama_arabic & "/" & teks_Surah & ": " & teks_From & "-" & teks_To & ")"
                         End If
 
                     End If
@@ -693,9 +693,9 @@ Public Class QKRibbon
                 End If
                 If useAddress Then
                     If teks_From = teks_To Then
-                        ayat &= " (" & surat(teks_Surah).nama_arabic & "/" & CStr(teks_Surah) & ": " & CStr(teks_From) & ")"
+                        ayat &= " (" & surat(teks_Surah).nama_arabic & "/" & teks_Surah & ": " & teks_From & ")"
                     Else
-                        ayat = ayat & " (" & surat(teks_Surah).nama_arabic & "/" & CStr(teks_Surah) & ": " & CStr(teks_From) & "-" & CStr(teks_To) & ")"
+                        ayat = ayat & " (" & surat(teks_Surah).nama_arabic & "/" & teks_Surah & ": " & teks_From & "-" & teks_To & ")"
                     End If
 
                 End If
@@ -940,10 +940,10 @@ Public Class QKRibbon
             applicationObject.Selection.Font.Name = My.Settings.TranslationFontDefault
         End If
         If multiTrans = True Then
-            applicationObject.Selection.TypeText((listTerjemah(a).trans_name))
+            applicationObject.Selection.TypeText(listTerjemah(a).trans_name)
         Else
             If teks_From = p Then
-                applicationObject.Selection.TypeText((listTerjemah(a).trans_name))
+                applicationObject.Selection.TypeText(listTerjemah(a).trans_name)
             End If
         End If
         If tgBrowse = False AndAlso temanya <> "" Then
@@ -951,7 +951,7 @@ Public Class QKRibbon
         End If
 
         applicationObject.Selection.TypeParagraph()
-        applicationObject.Selection.TypeText((teks))
+        applicationObject.Selection.TypeText(teks)
     End Sub
     Private Sub tulisayat(teks As String)
         teks = Replace(teks, "  ", " ")
@@ -964,7 +964,7 @@ Public Class QKRibbon
         applicationObject.Selection.Font.SizeBi = arabfontsize
         applicationObject.Selection.Font.NameBi = fontAyahName
         applicationObject.Selection.RtlRun()
-        applicationObject.Selection.TypeText((teks))
+        applicationObject.Selection.TypeText(teks)
     End Sub
     Private Sub tulistanda(teks As String)
         teks = Replace(teks, "  ", " ")
@@ -977,7 +977,7 @@ Public Class QKRibbon
         applicationObject.Selection.Font.SizeBi = Main.arabfontsize
         applicationObject.Selection.Font.NameBi = "LANRODEX MSI ISYARAT"
         applicationObject.Selection.RtlRun()
-        applicationObject.Selection.TypeText((teks))
+        applicationObject.Selection.TypeText(teks)
     End Sub
     Public Function CheckForInternetConnection() As Boolean
         Try

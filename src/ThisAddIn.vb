@@ -266,7 +266,7 @@ Partial Public NotInheritable Class ThisAddIn
         Me.InitializeControls()
         Me.InitializeComponents()
         Me.InitializeData()
-        MyBase.Tag = CStr(Rnd() * 10) & "T"
+        MyBase.Tag = Rnd() * 10 & "T"
     End Sub
 
     <System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Tools.Office.ProgrammingModel.dll", "14.0.0.0")> _

@@ -35,7 +35,7 @@ Public Class frmTTQIW
             Dim DeltaY As Integer = m_PanStartPoint.Y - e.Y
             ' AutoScrollPosition reads back negative offsets but is set with positive ones, so
             ' subtracting it adds the drag distance to the current scroll.
-            Panel1.AutoScrollPosition = New System.Drawing.Point((DeltaX - Panel1.AutoScrollPosition.X), (DeltaY - Panel1.AutoScrollPosition.Y))
+            Panel1.AutoScrollPosition = New System.Drawing.Point(DeltaX - Panel1.AutoScrollPosition.X, DeltaY - Panel1.AutoScrollPosition.Y)
         End If
     End Sub
 
