@@ -255,8 +255,6 @@ Public Class QKRibbon
             Case "cbTranslation"
                 item = listTerjemah(index).trans_name
             Case "temaquran"
-                Dim surah As String
-                surah = (index + 1) & ". " & Main.surat(index + 1).nama_dun
                 item = Main.tema(index + 1).tema
 
 
@@ -846,9 +844,7 @@ Public Class QKRibbon
     Private Sub cetakDefaultTranlation(ByVal P As Integer, Optional enter As Boolean = False, Optional j As Boolean = True)
 
         Dim selectedTranslationIndex As Integer = cariIndexTerjemah(My.Settings.Translation)
-        Dim defaultTranslatione As String = ""
-
-        defaultTranslatione = Main.getTerjemah(listTerjemah(selectedTranslationIndex).type, listTerjemah(selectedTranslationIndex).transkey, Main.idx(teks_Surah, P))
+        Dim defaultTranslatione As String = Main.getTerjemah(listTerjemah(selectedTranslationIndex).type, listTerjemah(selectedTranslationIndex).transkey, Main.idx(teks_Surah, P))
         If listTerjemah(selectedTranslationIndex).trans_dir = "rtl" Then
             defaultTranslatione = defaultTranslatione & " (" & arabicnumber(P) & ")"
         Else
@@ -856,23 +852,18 @@ Public Class QKRibbon
         End If
 
         If useAddress Then
-            Dim z As String
             If teks_From = teks_To Then
                 If listTerjemah(selectedTranslationIndex).trans_dir = "rtl" Then
-                    z = arabicnumber(P)
-                    defaultTranslatione = defaultTranslatione & " (" & Main.surat(teks_Surah).nama_arabic & "/" & teks_Surah & ":" & z & ")"
+                    defaultTranslatione = defaultTranslatione & " (" & Main.surat(teks_Surah).nama_arabic & "/" & teks_Surah & ":" & arabicnumber(P) & ")"
                 Else
-                    z = P
                     defaultTranslatione = defaultTranslatione & " (" & Main.surat(teks_Surah).nama_dun & "/" & teks_Surah & ":" & P & ")"
                 End If
 
             Else
                 If P = teks_To Then
                     If listTerjemah(selectedTranslationIndex).trans_dir = "rtl" Then
-                        z = arabicnumber(P)
                         defaultTranslatione = defaultTranslatione & " (" & Main.surat(teks_Surah).nama_arabic & "/" & teks_Surah & ":" & arabicnumber(teks_From) & "-" & arabicnumber(teks_To) & ")"
                     Else
-                        z = P
                         defaultTranslatione = defaultTranslatione & " (" & Main.surat(teks_Surah).nama_dun & "/" & teks_Surah & ":" & teks_From & "-" & teks_To & ")"
                     End If
                 End If
