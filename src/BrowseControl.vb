@@ -122,7 +122,7 @@ L0:
 
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btntema.Click
+    Private Sub btntema_Click(sender As Object, e As EventArgs) Handles btntema.Click
         lstTema.Items.Clear()
         For j As Int16 = 0 To tema.Count - 1
             lstTema.Items.Add(j + 1 & ". " & tema(j).tema)
@@ -142,7 +142,7 @@ L0:
     End Sub
 
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnSurah.Click
+    Private Sub btnSurah_Click(sender As Object, e As EventArgs) Handles btnSurah.Click
         btnSurah.Visible = False
         btntema.Visible = True
         Label1.Visible = True

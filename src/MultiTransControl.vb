@@ -44,15 +44,15 @@ Public Class MultiTransControl
     Private Sub MultiTransControl_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' Any error leaves the remaining controls where they are.
         On Error GoTo L0
-        cbTransMulti.Width = Globals.ThisAddIn.MultITranslationPane.Width - 25
+        cbTransMulti.Width = Globals.ThisAddIn.MultiTranslationPane.Width - 25
         cbTransMulti.Left = 10
         ' A pane 800 high gives a list 200 high and puts the font label at 40 + 200 + 20 = 260.
-        cbTransMulti.Height = Globals.ThisAddIn.MultITranslationPane.Height * 0.25
+        cbTransMulti.Height = Globals.ThisAddIn.MultiTranslationPane.Height * 0.25
         cbTransMulti.Top = 40
 
         lbListFont.Top = cbTransMulti.Top + cbTransMulti.Height + 20
         lstFont.Top = lbListFont.Top + lbListFont.Height + 10
-        lstFont.Height = Globals.ThisAddIn.MultITranslationPane.Height - lstFont.Top - 40
+        lstFont.Height = Globals.ThisAddIn.MultiTranslationPane.Height - lstFont.Top - 40
         lstFont.Width = cbTransMulti.Width
         lstFont.Left = 10
         lbListFont.Left = 10

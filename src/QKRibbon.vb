@@ -293,8 +293,8 @@ Public Class QKRibbon
         Select Case control.Id
             Case "surahFrom"
                 For i As Integer = 1 To 114
-                    Dim aa As String = i & ". " & Main.surat(i).nama_dun
-                    If aa = text Then
+                    Dim item As String = i & ". " & Main.surat(i).nama_dun
+                    If item = text Then
                         teks_Surah = i
                         Exit For
                     End If
@@ -844,27 +844,27 @@ Public Class QKRibbon
     Private Sub cetakDefaultTranlation(ByVal P As Integer, Optional enter As Boolean = False, Optional j As Boolean = True)
 
         Dim selectedTranslationIndex As Integer = cariIndexTerjemah(My.Settings.Translation)
-        Dim defaultTranslatione As String = Main.getTerjemah(listTerjemah(selectedTranslationIndex).type, listTerjemah(selectedTranslationIndex).transkey, Main.idx(teks_Surah, P))
+        Dim defaultTranslation As String = Main.getTerjemah(listTerjemah(selectedTranslationIndex).type, listTerjemah(selectedTranslationIndex).transkey, Main.idx(teks_Surah, P))
         If listTerjemah(selectedTranslationIndex).trans_dir = "rtl" Then
-            defaultTranslatione = defaultTranslatione & " (" & arabicnumber(P) & ")"
+            defaultTranslation = defaultTranslation & " (" & arabicnumber(P) & ")"
         Else
-            defaultTranslatione = P & ".  " & defaultTranslatione
+            defaultTranslation = P & ".  " & defaultTranslation
         End If
 
         If useAddress Then
             If teks_From = teks_To Then
                 If listTerjemah(selectedTranslationIndex).trans_dir = "rtl" Then
-                    defaultTranslatione = defaultTranslatione & " (" & Main.surat(teks_Surah).nama_arabic & "/" & teks_Surah & ":" & arabicnumber(P) & ")"
+                    defaultTranslation = defaultTranslation & " (" & Main.surat(teks_Surah).nama_arabic & "/" & teks_Surah & ":" & arabicnumber(P) & ")"
                 Else
-                    defaultTranslatione = defaultTranslatione & " (" & Main.surat(teks_Surah).nama_dun & "/" & teks_Surah & ":" & P & ")"
+                    defaultTranslation = defaultTranslation & " (" & Main.surat(teks_Surah).nama_dun & "/" & teks_Surah & ":" & P & ")"
                 End If
 
             Else
                 If P = teks_To Then
                     If listTerjemah(selectedTranslationIndex).trans_dir = "rtl" Then
-                        defaultTranslatione = defaultTranslatione & " (" & Main.surat(teks_Surah).nama_arabic & "/" & teks_Surah & ":" & arabicnumber(teks_From) & "-" & arabicnumber(teks_To) & ")"
+                        defaultTranslation = defaultTranslation & " (" & Main.surat(teks_Surah).nama_arabic & "/" & teks_Surah & ":" & arabicnumber(teks_From) & "-" & arabicnumber(teks_To) & ")"
                     Else
-                        defaultTranslatione = defaultTranslatione & " (" & Main.surat(teks_Surah).nama_dun & "/" & teks_Surah & ":" & teks_From & "-" & teks_To & ")"
+                        defaultTranslation = defaultTranslation & " (" & Main.surat(teks_Surah).nama_dun & "/" & teks_Surah & ":" & teks_From & "-" & teks_To & ")"
                     End If
                 End If
             End If
@@ -872,9 +872,9 @@ Public Class QKRibbon
 
         End If
 
-        If enter Then defaultTranslatione = vbCr & defaultTranslatione
-        defaultTranslatione = defaultTranslatione & vbCr
-        tulisTerjemah(defaultTranslatione, P, selectedTranslationIndex, True)
+        If enter Then defaultTranslation = vbCr & defaultTranslation
+        defaultTranslation = defaultTranslation & vbCr
+        tulisTerjemah(defaultTranslation, P, selectedTranslationIndex, True)
         temanya = ""
 
     End Sub

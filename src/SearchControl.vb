@@ -39,7 +39,7 @@ Public Class SearchControl
 L0:
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles rbTranslation.CheckedChanged
+    Private Sub rbTranslation_CheckedChanged(sender As Object, e As EventArgs) Handles rbTranslation.CheckedChanged
         txtSearchq.Text = ""
         If rbTranslation.Checked = True Then
             txtSearchq.RightToLeft = RightToLeft.No
@@ -139,7 +139,7 @@ L0:
     End Structure
     Private Sub lstHasil_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstHasil.SelectedIndexChanged
         Dim stringasli As String, stringmod As String
-        Dim i() As String, hrf() As Integer
+        Dim modWords() As String, hrf() As Integer
         Dim hrfmax As Integer
         Dim ksplit As String()
         If lstHasil.SelectedIndex < 0 Then Exit Sub
@@ -156,14 +156,14 @@ L0:
             richDisplay.Visible = True
             stringasli = richDisplay.Text
             stringmod = ""
-            i = stringmod.Split(" ")
+            modWords = stringmod.Split(" ")
             ReDim hrf(0)
             If rdWord.Checked = True Then
-                If Not i Is Nothing Then
-                    For a = 0 To UBound(i)
+                If Not modWords Is Nothing Then
+                    For a = 0 To UBound(modWords)
                         If Not ksplit Is Nothing Then
                             For b = 0 To UBound(ksplit)
-                                If i(a) = ksplit(b) Then
+                                If modWords(a) = ksplit(b) Then
                                     ReDim Preserve hrf(hrfmax)
                                     hrf(hrfmax) = a
                                     hrfmax += 1
@@ -175,7 +175,7 @@ L0:
                 End If
             Else
                 richDisplay.Text = stringmod
-                Dim xx As Integer = 0
+                Dim nextMatch As Integer = 0
                 Dim kk As String() = stringasli.Trim.Split(" ")
                 Dim st As Integer = 0
                 richDisplay.Text = ""
@@ -190,13 +190,13 @@ L0:
                     End If
 
                     If hrfmax > 0 Then
-                        ' hrf holds matching word positions in ascending order. xx moves forward
-                        ' through them and stays on the last one.
-                        If hrf(xx) = a Then
-                            warnain1(xx).st = st
-                            warnain1(xx).pan = kk(a).Length
-                            If xx < UBound(hrf) Then
-                                xx = xx + 1
+                        ' hrf holds matching word positions in ascending order. nextMatch moves
+                        ' forward through them and stays on the last one.
+                        If hrf(nextMatch) = a Then
+                            warnain1(nextMatch).st = st
+                            warnain1(nextMatch).pan = kk(a).Length
+                            If nextMatch < UBound(hrf) Then
+                                nextMatch = nextMatch + 1
                             End If
                         End If
                     End If

@@ -225,7 +225,7 @@ Partial Public NotInheritable Class ThisAddIn
         End Get
     End Property
 
-    Public ReadOnly Property MultITranslationPane() As CustomTaskPane
+    Public ReadOnly Property MultiTranslationPane() As CustomTaskPane
         Get
             Return myMultiTranslationPane
         End Get
