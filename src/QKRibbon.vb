@@ -440,7 +440,7 @@ Public Class QKRibbon
 
                     '====PENTING=====
                     If multiTrans = False Then
-                        cetakDefaultTranlation(i, False, True)
+                        cetakDefaultTranslation(i, False, True)
                     Else
                         For ii As Integer = 0 To jmlter
                             If listTerjemah(ii).cek = True Then
@@ -511,7 +511,7 @@ Public Class QKRibbon
                 For i = teks_From To teks_To
                     '====PENTING=====
                     If multiTrans = False Then
-                        cetakDefaultTranlation(i, False, True)
+                        cetakDefaultTranslation(i, False, True)
                     Else
                         For ii As Integer = 0 To jmlter
                             If listTerjemah(ii).cek = True Then
@@ -620,7 +620,7 @@ Public Class QKRibbon
                 For i = teks_From To teks_To
                     '====PENTING=====
                     If multiTrans = False Then
-                        cetakDefaultTranlation(i, False, True)
+                        cetakDefaultTranslation(i, False, True)
                     Else
                         For ii As Integer = 0 To jmlter
                             If listTerjemah(ii).cek = True Then
@@ -726,7 +726,7 @@ Public Class QKRibbon
                 End If
                 If insertTranslation Then
                     If multiTrans = False Then
-                        cetakDefaultTranlation(aya, False, True)
+                        cetakDefaultTranslation(aya, False, True)
                     Else
                         For t As Integer = 0 To jmlter
                             If listTerjemah(t).cek = True Then
@@ -813,7 +813,7 @@ Public Class QKRibbon
                 Main.applicationObject.Selection.TypeParagraph()
                 For i = teks_From To teks_To
                     If multiTrans = False Then
-                        cetakDefaultTranlation(i, False, True)
+                        cetakDefaultTranslation(i, False, True)
                     Else
                         For ii As Integer = 0 To jmlter
                             If listTerjemah(ii).cek = True Then
@@ -841,7 +841,7 @@ Public Class QKRibbon
         Next
         Return 0
     End Function
-    Private Sub cetakDefaultTranlation(ByVal P As Integer, Optional enter As Boolean = False, Optional j As Boolean = True)
+    Private Sub cetakDefaultTranslation(ByVal P As Integer, Optional enter As Boolean = False, Optional j As Boolean = True)
 
         Dim selectedTranslationIndex As Integer = cariIndexTerjemah(My.Settings.Translation)
         Dim defaultTranslation As String = Main.getTerjemah(listTerjemah(selectedTranslationIndex).type, listTerjemah(selectedTranslationIndex).transkey, Main.idx(teks_Surah, P))

@@ -58,7 +58,7 @@ Partial Public NotInheritable Class ThisAddIn
     ''' Removes every pane titled "Cari dalam Al-Qur'an". The title must match the one used in
     ''' loadSearchPane, and the loop runs backwards so RemoveAt does not skip entries.
     ''' </summary>
-    Public Sub RemoveSeachPanes()
+    Public Sub RemoveSearchPanes()
         Dim a As Integer
         Dim ctp As CustomTaskPane
 
@@ -91,7 +91,7 @@ Partial Public NotInheritable Class ThisAddIn
     Public Sub loadSearchPane(doc As Microsoft.Office.Interop.Word.Document)
         mySearchPaneCtrl = New SearchControl()
         mySearchPaneCtrl.Visible = True
-        ' The title is the key RemoveSeachPanes matches on, so the two strings must be changed
+        ' The title is the key RemoveSearchPanes matches on, so the two strings must be changed
         ' together.
         myCustomTaskPane = CustomTaskPanes.Add(mySearchPaneCtrl, "Cari dalam Al-Qur'an", doc.ActiveWindow())
         myCustomTaskPane.DockPosition = Office.MsoCTPDockPosition.msoCTPDockPositionRight
@@ -183,11 +183,11 @@ Partial Public NotInheritable Class ThisAddIn
             Main.tgSearch = b
             ' Existing search panes are removed first, so repeated calls with True do not keep the
             ' old panes.
-            RemoveSeachPanes()
+            RemoveSearchPanes()
 
             AddAllSearchPanes()
         Else
-            RemoveSeachPanes()
+            RemoveSearchPanes()
         End If
 
         Main.tgSearch = b
@@ -211,7 +211,7 @@ Partial Public NotInheritable Class ThisAddIn
 
     ''' <summary>
     ''' Returns the pane from the latest loadSearchPane call. It is Nothing before the first call,
-    ''' and RemoveSeachPanes does not clear it.
+    ''' and RemoveSearchPanes does not clear it.
     ''' </summary>
     Public ReadOnly Property SearchPane() As CustomTaskPane
         Get
