@@ -22,7 +22,7 @@ Partial Public NotInheritable Class ThisAddIn
     <System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Tools.Office.ProgrammingModel.dll", "14.0.0.0")> _
     Friend WithEvents Application As Microsoft.Office.Interop.Word.Application
 
-    Private WithEvents myCustomTaskPane As CustomTaskPane
+    Private WithEvents mySearchPane As CustomTaskPane
     Private WithEvents myBrowsePane As CustomTaskPane
     Private WithEvents myMultiTranslationPane As CustomTaskPane
 
@@ -93,8 +93,8 @@ Partial Public NotInheritable Class ThisAddIn
         mySearchPaneCtrl.Visible = True
         ' The title is the key RemoveSearchPanes matches on, so the two strings must be changed
         ' together.
-        myCustomTaskPane = CustomTaskPanes.Add(mySearchPaneCtrl, "Cari dalam Al-Qur'an", doc.ActiveWindow())
-        myCustomTaskPane.DockPosition = Office.MsoCTPDockPosition.msoCTPDockPositionRight
+        mySearchPane = CustomTaskPanes.Add(mySearchPaneCtrl, "Cari dalam Al-Qur'an", doc.ActiveWindow())
+        mySearchPane.DockPosition = Office.MsoCTPDockPosition.msoCTPDockPositionRight
     End Sub
 
     Public Sub loadBrowsePane(doc As Microsoft.Office.Interop.Word.Document)
@@ -149,7 +149,7 @@ Partial Public NotInheritable Class ThisAddIn
     Private Sub AddAllSearchPanes()
         For Each doc As Word.Document In Application.Documents
             loadSearchPane(doc)
-            myCustomTaskPane.Visible = True
+            mySearchPane.Visible = True
         Next
     End Sub
 
@@ -215,7 +215,7 @@ Partial Public NotInheritable Class ThisAddIn
     ''' </summary>
     Public ReadOnly Property SearchPane() As CustomTaskPane
         Get
-            Return myCustomTaskPane
+            Return mySearchPane
         End Get
     End Property
 
