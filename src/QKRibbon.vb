@@ -410,11 +410,11 @@ Public Class QKRibbon
                 frm = New pdfViewer
                 frm.ShowDialog()
             Case "pandIsyarat"
-                If Not IO.File.Exists(pathnya & "\Buku Panduan Belajar Membaca Mushaf Al-Qur'an Isyarat Versi PDF_LANRODEX.pdf") Then
+                If Not IO.File.Exists(download.guidePath()) Then
                     frm = New download
                     frm.ShowDialog()
                 End If
-                Process.Start(pathnya & "\Buku Panduan Belajar Membaca Mushaf Al-Qur'an Isyarat Versi PDF_LANRODEX.pdf")
+                Process.Start(download.guidePath())
         End Select
 
     End Sub
